@@ -1,0 +1,63 @@
+Partial Class FMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tbListe As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents pnlMekanlar As Panel
+    Friend WithEvents tpDetay As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents pnlAlt As Panel
+    Friend WithEvents tcMasa As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tbHarita As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tbMasaListe As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents PB1 As PictureBox
+    Friend WithEvents pnlMasaListesi As Panel
+    Friend WithEvents pnlAltDetay As Panel
+    Friend WithEvents pnlAdisyonSol As Panel
+    Friend WithEvents pnlAdisyonDetay As Panel
+    Friend WithEvents lblSiparisBaslik As Label
+    Friend WithEvents lblASaatBaslik As Label
+    Friend WithEvents lblMasaBaslik As Label
+    Friend WithEvents lblAdisyonBaslik As Label
+    Friend WithEvents lblSiparis As Label
+    Friend WithEvents lblASaat As Label
+    Friend WithEvents lblMasa As Label
+    Friend WithEvents lblAdisyon As Label
+    Friend WithEvents PictureEdit1 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents lblCep As Label
+    Friend WithEvents lblAdres As Label
+    Friend WithEvents lblCari As Label
+    Friend WithEvents lblBakiye As Label
+    Friend WithEvents lblTel As Label
+    Friend WithEvents lblToplam As Label
+    Friend WithEvents lblToplamBaslik As Label
+    Friend WithEvents pnlCari As Panel
+    Friend WithEvents lblMasaBirlestir As Label
+    Friend WithEvents lblYeniAdisyon As Label
+    Friend WithEvents lblMasaDegistir As Label
+    Friend WithEvents tcMenuListeleri As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tbUrunGezgini As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents ButPan1 As ButPan
+    Friend WithEvents tbUrunOzellik As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents pnlPorsiyon As Panel
+    Friend WithEvents pnlMiktar As Panel
+    Friend WithEvents btnMiktarArttir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblMiktarBaslik As Label
+    Friend WithEvents btnIptal As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnIkram As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnPorsiyonAzalt As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnPorsiyonArttir As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblPorsiyonBaslik As Label
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents ButList1 As ButList
+    Friend WithEvents pcOzellikGizle As PictureBox
+    Friend WithEvents lblAdisyonListesi As Label
+    Friend WithEvents tbPaket As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents lbUrunListesi As DevExpress.XtraEditors.ListBoxControl
+    Friend WithEvents pnlMiktarDegistir As Panel
+    Friend WithEvents pnlPaket As Panel
+    Friend WithEvents btnKilitle As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnMasaKapat As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnCikis As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnYazdir As DevExpress.XtraEditors.SimpleButton
+
+End Class
