@@ -160,7 +160,7 @@ Partial Public Class FMain
             Try
                 PB1.Image = New Bitmap(NULA(Tablo4, 0, "a_harita"))
             Catch ex As Exception
-                PB1.Image = New Bitmap(100, 100, 2, Imaging.PixelFormat.Format24bppRgb, IntPtr.Zero)
+                PB1.Image = New Bitmap(100, 100, Imaging.PixelFormat.Format24bppRgb)
             End Try
 
             For i = 0 To Tablo.Rows.Count - 1

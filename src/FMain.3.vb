@@ -5,7 +5,7 @@ Imports lannolix.eyazdll4
 Partial Public Class FMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private Sub FMain_Resize(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FMain_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles pnlMekanlar.Resize
         Dim GenisPan As Integer
         Dim sira As Integer = 0
         If pnlMekanlar.Controls.Count = 0 Then Exit Sub
@@ -291,7 +291,7 @@ Partial Public Class FMain
         End If
     End Sub
 
-    Private Sub BtnMiktarAzalt_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BtnMiktarAzalt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMiktarAzalt.Click
         Dim adisyonSQL As String = ""
         Dim Satirsira As Integer = 0
         Try

@@ -271,6 +271,22 @@ Module General
     End Function
 
     ''' <summary>
+    ''' Opens a new bill on table MasaId (a package when negative) for customer CariId, locked to this
+    ''' user, and returns its id. A table becomes full with this bill and its opening time.
+    ''' </summary>
+    Public Function Adisyon_Yeni(ByVal MasaId As Long, ByVal CariId As Long) As Long
+        Dim AdisyonId As Long
+        SQL_KOS("INSERT INTO " & KUL.tfrm & "men_adisyonmas (a_mid, a_tarih, a_saat, a_userid, a_cid, a_subeid, a_durum, a_kilit) VALUES (@0, @1, @2, @3, @4, @5, 0, @3)",
+                New Object() {MasaId, TTAR.TR2UK(TTAR.TARIH()), Now.ToLongTimeString, Val(KUL.KOD), CariId, SubeLocal.Id})
+        AdisyonId = NULN(SQL_TABLO("SELECT MAX(a_id) AS a_id FROM " & KUL.tfrm & "men_adisyonmas WHERE a_mid = @0", New Object() {MasaId}), 0, "a_id")
+        If MasaId > 0 Then
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_durum = @0, a_acsaat = @1, a_adsnosu = @2 WHERE a_id = @3",
+                    New Object() {XL_DOLU, TTAR.TR2UK(TTAR.TARIH()) & " " & Now.ToShortTimeString, AdisyonId, MasaId})
+        End If
+        Return AdisyonId
+    End Function
+
+    ''' <summary>
     ''' Looks up the product's sale price and adds one unit of it as a waiting line under AdisyonId.
     ''' On failure it returns False with a reason in HataTxt.
     ''' </summary>

@@ -149,7 +149,7 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Tahsilat_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub Tahsilat_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F8 Then
 
             ' Tekrar blocks a second confirmation while one is already running. Each shortcut key
@@ -166,7 +166,7 @@ Partial Public Class Tahsilat
             ' Remaining balance divided by the rate of the selected currency. Example: 300
             ' remaining at a rate of 30 gives 10. The label text is parsed as formatted.
             Tsayi1.TextBox1.Text = CDbl(L_Kalan.Text) / doviz_kuru(Val(Label16.Tag), TTAR.TARIH)
-            Label8_Click(sender, e)
+            Label4_Click(sender, e)
             Hesapla()
 
             If Tekrar = True Then
@@ -199,7 +199,7 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Tahsilat_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Tahsilat_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim SRG As String = ""
         Dim S1 As New DataTable
         Label52.Tag = KUL.PERSONEL_ID
@@ -317,7 +317,7 @@ Partial Public Class Tahsilat
             End If
 
             If KullaniciLocal.Iskonto = "Hayır" Then
-                LannolixPanel7.Enabled = False
+                EyazPanel7.Enabled = False
             End If
 
             Select Case (Yazarkasa)
@@ -342,7 +342,7 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Label4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblNakit.Click
         ' A zero amount adds no line.
         If Tsayi1.D_Deger = 0 Then Exit Sub
         Dim GELEN As String
@@ -389,7 +389,7 @@ Partial Public Class Tahsilat
     Private Sub Tsayi5_xLANNOLIX_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
         Hesapla()
     End Sub
-    Private Sub Tsayi6_xLANNOLIX_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Tsayi6_xLANNOLIX_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Tsayi6.xLANNOLIX_LostFocus
         Hesapla()
     End Sub
     Private Sub Tsayi7_xLANNOLIX_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Tsayi7.xLANNOLIX_LostFocus
@@ -440,7 +440,7 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Label50_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Label50_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label52.Click
         Dim F As New Kartlar With {.KTUR = "PERSONEL"}
         F.ShowDialog()
         If F.K_ID <> 0 Then
@@ -504,20 +504,157 @@ Partial Public Class Tahsilat
         Tsayi11.TextBox1.SelectAll()
     End Sub
 
-    Private Sub Label53_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Label53_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeArttir.Click
         Dim BIN As Double = 0
         BIN = Tsayi11.D_Deger
         BIN = Math.Abs(BIN)
         ' Forces a negative percentage. In Hesapla, −10% multiplies by 1.10, so 200 becomes 220
         ' and Tsayi7 gets −20.
         Tsayi11.TextBox1.Text = BIN * -1
+        Hesapla()
     End Sub
 
-    Private Sub Label57_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Label57_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeEksilt.Click
         Dim FAT As Double = 0
         FAT = Tsayi11.D_Deger
         FAT = Math.Abs(FAT)
         ' Forces the percentage back to positive.
         Tsayi11.TextBox1.Text = FAT * 1
+        Hesapla()
+    End Sub
+
+    ' The amount still to pay, as Hesapla last left it.
+    Private Function Kalan() As Double
+        Return Val(V_SIL(L_Kalan.Text))
+    End Function
+
+    ''' <summary>
+    ''' Confirms the payment: refused while something remains to pay. In one transaction it writes
+    ''' the sale (stkhmas), its payments, the points spent and earned and the open-account balance,
+    ''' then closes the bill's lines and the bill and frees its table and the tables joined to it.
+    ''' </summary>
+    Private Sub Onayla()
+        Hesapla()
+        If Kalan() > 0 Then
+            MKUTU("Kalan Tutar Ödenmeden Adisyon Kapatılamaz: " & L_Kalan.Text, "T", "Uyarı")
+            Exit Sub
+        End If
+        Tekrar = True
+        Dim Prm As New List(Of Object)
+        Dim P = Function(v As Object) As String
+                    Prm.Add(v)
+                    Return "@" & (Prm.Count - 1)
+                End Function
+        Dim Masa As String = P(Val(lblMasa.Tag)), Adisyon As String = P(Val(lblAdisyon.Text)), Cari As String = P(Val(Label38.Tag))
+        Dim Tarih As String = P(TTAR.TR2UK(TTAR.TARIH())), Saat As String = P(Now.ToLongTimeString)
+        Dim Tutar As Double = Val(V_SIL(L_Tutar.Tag)), Net As Double = Val(V_SIL(L_Tutar.Text))
+        Dim SQ As String = "BEGIN TRY" & vbCrLf & "BEGIN TRANSACTION" & vbCrLf
+        SQ &= "INSERT INTO " & KUL.tper & "stkhmas (a_gc, a_tur, a_cid, a_adsid, a_mid, a_tutar, a_iskonto, a_net, a_personelid, a_subeid, a_tarih, a_saat) VALUES ('C', " &
+              P(If(RB_Fatura.Checked, "FATURA", "FIS")) & ", " & Cari & ", " & Adisyon & ", " & Masa & ", " & P(Tutar) & ", " & P(Tutar - Net) & ", " & P(Net) & ", " &
+              P(Val(Label52.Tag)) & ", " & P(SubeLocal.Id) & ", " & Tarih & ", " & Saat & ")" & vbCrLf
+        Dim Odeme = Sub(Tur As String, Doviz As Long, Banka As Long, Miktar As Double, Kur As Double, TL As Double)
+                        If TL = 0 Then Exit Sub
+                        SQ &= "INSERT INTO " & KUL.tper & "tahsilat (a_adsid, a_tur, a_dovizid, a_bankaid, a_tutar, a_kur, a_tltutar) VALUES (" & Adisyon & ", " &
+                              P(Tur) & ", " & P(Doviz) & ", " & P(Banka) & ", " & P(Miktar) & ", " & P(Kur) & ", " & P(TL) & ")" & vbCrLf
+                    End Sub
+        ' A cash line holds the currency's name, the amount, the rate, the TL value and the
+        ' currency's id in the widths Label4_Click writes.
+        For Each Satir As String In ListBox1.Items
+            Odeme("NAKIT", Val(Satir.Substring(41)), 0, Val(V_SIL(Satir.Substring(12, 10))), Val(Satir.Substring(22, 10)), Val(V_SIL(Satir.Substring(32, 10))))
+        Next
+        Odeme("KREDI KARTI", 0, Val(Label27.Tag), Tsayi4.D_Deger, 1, Tsayi4.D_Deger)
+        Odeme("KREDI KARTI", 0, Val(Label46.Tag), Tsayi9.D_Deger, 1, Tsayi9.D_Deger)
+        Odeme("PUAN", 0, 0, Tsayi6.D_Deger, 1, Tsayi6.D_Deger)
+        Odeme("ACIK HESAP", 0, 0, Tsayi10.D_Deger, 1, Tsayi10.D_Deger)
+        If Tsayi6.D_Deger <> 0 Then
+            SQ &= "INSERT INTO " & KUL.tfrm & "puancari (a_cid, a_tip, a_hpuan, a_adsid, a_tarih) VALUES (" & Cari & ", 2, " & P(Tsayi6.D_Deger) & ", " & Adisyon & ", " & Tarih & ")" & vbCrLf
+        End If
+        If PUAN And PYTL > 0 Then
+            SQ &= "INSERT INTO " & KUL.tfrm & "puancari (a_cid, a_tip, a_kpuan, a_adsid, a_tarih) VALUES (" & Cari & ", 1, " & P(Math.Floor(Net / PYTL) * PPUAN) & ", " & Adisyon & ", " & Tarih & ")" & vbCrLf
+        End If
+        If Tsayi10.D_Deger <> 0 Then
+            SQ &= "UPDATE " & KUL.tfrm & "cari SET a_bakiye = a_bakiye + " & P(Tsayi10.D_Deger) & " WHERE a_id = " & Cari & vbCrLf
+        End If
+        SQ &= "UPDATE " & KUL.tfrm & "men_adisyon SET a_durum = " & P(XL_Kapanan) & " WHERE a_mid = " & Masa & " AND a_master_id = " & Adisyon & vbCrLf
+        SQ &= "UPDATE " & KUL.tfrm & "men_adisyonmas SET a_durum = 1, a_kilit = 0 WHERE a_id = " & Adisyon & vbCrLf
+        SQ &= "UPDATE " & KUL.tfrm & "men_masa SET a_durum = " & P(XL_BOS) & ", a_adsbas = 0, a_adsnosu = 0 WHERE a_id = " & Masa &
+              " AND NOT EXISTS (SELECT a_id FROM " & KUL.tfrm & "men_adisyonmas WHERE a_mid = " & Masa & " AND a_durum = 0)" & vbCrLf
+        SQ &= "UPDATE " & KUL.tfrm & "men_masa SET a_durum = " & P(XL_BOS) & " WHERE a_id IN (SELECT a_ymid FROM " & KUL.tfrm & "men_masbir WHERE a_amid = " & Masa & ")" & vbCrLf
+        SQ &= "DELETE FROM " & KUL.tfrm & "men_masbir WHERE a_amid = " & Masa & vbCrLf
+        SQ &= "COMMIT" & vbCrLf & "SELECT 1 as EB" & vbCrLf & "END TRY" & vbCrLf & "BEGIN CATCH" & vbCrLf & "IF @@TRANCOUNT > 0" & vbCrLf & "ROLLBACK" & vbCrLf & "SELECT 0 as EB" & vbCrLf & "END CATCH"
+        Dim Sonuc As Boolean = NULN(SQL_TABLO(SQ, Prm.ToArray), 0, "EB") = 1
+        Tekrar = False
+        If Sonuc Then
+            DialogResult = DialogResult.OK
+        Else
+            MKUTU("Tahsilat Kaydedilemedi", "T", "Uyarı")
+        End If
+    End Sub
+
+    Private Sub BtnOnayla_Click(sender As Object, e As EventArgs) Handles btnOnayla.Click
+        If Tekrar = True Then
+            MKUTU("işlem Zaten Sürüyor. (Tekrar Kontrol)", "T", "Uyarı")
+        Else
+            Onayla()
+        End If
+    End Sub
+
+    Private Sub BtnCikis_Click(sender As Object, e As EventArgs) Handles btnCikis.Click
+        DialogResult = DialogResult.Cancel
+    End Sub
+
+    Private Sub Label16_Click(sender As Object, e As EventArgs) Handles Label16.Click
+        Dim F As New Kartlar With {.KTUR = "DOVIZ"}
+        F.ShowDialog()
+        If F.K_ID <> 0 Then
+            Label16.Tag = F.K_ID
+            Label16.Text = F.K_AD & " Tahsilat      [F9]"
+        End If
+        F.Dispose()
+    End Sub
+
+    Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.Click
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
+        ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
+        Hesapla()
+    End Sub
+
+    Private Sub LblKK1_Click(sender As Object, e As EventArgs) Handles lblKK1.Click
+        If Val(Label27.Tag) = 0 Then Exit Sub
+        Tsayi4.TextBox1.Text = Tsayi4.D_Deger + Kalan()
+        Hesapla()
+    End Sub
+
+    Private Sub LblKK2_Click(sender As Object, e As EventArgs) Handles lblKK2.Click
+        If Val(Label46.Tag) = 0 Then Exit Sub
+        Tsayi9.TextBox1.Text = Tsayi9.D_Deger + Kalan()
+        Hesapla()
+    End Sub
+
+    Private Sub LblPuan_Click(sender As Object, e As EventArgs) Handles lblPuan.Click
+        Tsayi6.TextBox1.Text = Math.Min(Val(Label43.Text), Tsayi6.D_Deger + Kalan())
+        Hesapla()
+    End Sub
+
+    Private Sub LblAcikHesap_Click(sender As Object, e As EventArgs) Handles lblAcikHesap.Click
+        Tsayi10.TextBox1.Text = Tsayi10.D_Deger + Kalan()
+        Hesapla()
+    End Sub
+
+    Private Sub LblIndirim_Click(sender As Object, e As EventArgs) Handles lblIndirim.Click
+        Hesapla()
+    End Sub
+
+    Private Sub LblParalar_Click(sender As Object, e As EventArgs) Handles lblParalar.Click
+        FlyoutPanel1.ShowPopup()
+    End Sub
+
+    ' A banknote adds its value to the cash amount.
+    Private Sub PcbLira_Click(sender As Object, e As EventArgs) Handles pcbLira5.Click, pcbLira10.Click, pcbLira20.Click, pcbLira50.Click, pcbLira100.Click, pcbLira200.Click
+        Tsayi1.TextBox1.Text = Tsayi1.D_Deger + Val(CType(sender, Control).Name.Substring(7))
+    End Sub
+
+    Private Sub BtnPcbVazgec_Click(sender As Object, e As EventArgs) Handles btnPcbVazgec.Click
+        FlyoutPanel1.HidePopup()
     End Sub
 End Class
