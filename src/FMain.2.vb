@@ -203,7 +203,7 @@ Partial Public Class FMain
                             m.Label_altsol.Text = "KS:" & NULA(Tablo, i, "a_kisisay")
                             'diğerleri
                             m.xp_bilgi.Text = row(0)("a_adi")
-                            dt2 = CDate(Mid(NULA(Tablo2, 0, "a_tarih"), 1, 10) & " " & Mid(NULA(Tablo2, 0, "a_saat"), 11, 8))
+                            dt2 = CDate(Mid(row(0)("a_tarih"), 1, 10) & " " & Mid(row(0)("a_saat"), 11, 8))
 
                             '2.Label_ustsag
                             m.Label_ustsag.Text = "SS:" & DateDiff(DateInterval.Minute, dt2, dt) & " dk"

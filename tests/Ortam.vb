@@ -35,6 +35,13 @@ Public Module Ortam
         Next
     End Sub
 
+    ' A bill line as AdsUrunEkle writes it: line Sira of table MasaId on bill AdisyonId, one unit of
+    ' stock StokId at price Fiyat, "*" while it has not gone to the kitchen.
+    Public Function Satir(ByVal MasaId As Long, ByVal AdisyonId As Long, ByVal Sira As Integer, ByVal StokId As Long, ByVal Fiyat As Double, ByVal Yildiz As String) As String
+        Return String.Format("INSERT INTO F01_men_adisyon (a_yildiz, a_mid, a_sira, a_sid, a_adet, a_porsiyon, a_mik, a_brf, a_tut, a_tarih, a_saat, a_userid, a_not, a_durum, a_yer, a_cid, a_subeid, a_mutfakid, a_satdurum, a_iskoran, a_isktutar, a_master_id, a_refsira) " &
+                             "VALUES ('{0}', {1}, {2}, {3}, 1, 1, 1, {4}, {4}, '2026-12-15', '12:00:00', 1, '', 'BEKLEYEN', 'MASA', 1, 1, 1, 0, 0, 0, {5}, {2})", Yildiz, MasaId, Sira, StokId, Fiyat, AdisyonId)
+    End Function
+
     ' The first cell of a query's result, or Nothing.
     Public Function Oku(ByVal sq As String) As Object
         Dim dt As DataTable = SQL_TABLO(sq, New Object() {})
@@ -70,6 +77,20 @@ Public Module Ortam
                                   Yap(f)
                               End Sub
         Saat.Start()
+    End Sub
+
+    ' Picks row Id in the next Kartlar dialog; Id 0 closes it without a pick.
+    Public Sub KartSec(ByVal Id As Long)
+        Cevapla(Of Kartlar)(Sub(k)
+                                Dim dt As DataTable = k.lstKart.DataSource
+                                k.lstKart.SelectedIndex = dt.Rows.IndexOf(dt.Select("a_id = " & Id).FirstOrDefault)
+                                Tikla(If(Id = 0, k.btnVazgec, k.btnSec))
+                            End Sub)
+    End Sub
+
+    ' Opens table MasaId by tapping it on the venue's map.
+    Public Sub MasaAc(ByVal F As FMain, ByVal MasaId As Long)
+        Tikla(F.PB1.Controls.OfType(Of xpmasa).First(Function(m) Val(m.LABEL_masa.Tag) = MasaId).LABEL_masa)
     End Sub
 
     Public SonMesaj As String
