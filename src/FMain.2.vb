@@ -337,6 +337,7 @@ Partial Public Class FMain
         If General.MasaGorunumLocal = 0 Then
             Try
                 i = Val(sender.Tag)
+                iz = sender.Text
             Catch ex As Exception
                 Exit Sub
             End Try
@@ -352,8 +353,8 @@ Partial Public Class FMain
         Dim Tablo4 As New DataTable
         Dim Tablo5 As New DataTable
 
-        ' Only clicks in grid view set iz from the button text. A new package id is therefore made
-        ' only there, and it replaces the button's Tag value.
+        ' Both views set iz from the sender's text (a map table's name label, or the button). A new
+        ' package id is made here, and it replaces the button's Tag value.
         If iz = "YENI PAKET" Then
             Dim yenimid = 0
             Do

@@ -238,10 +238,10 @@ Partial Public Class FMain
             pnlMiktar.Visible = True
             btnMiktarArttir.Enabled = True
             btnMiktarGiris.Visible = True
-            ' Rows with a_sid -1453 are listed along with the product's own features.
-            ' CopyToDataTable throws if no row matches.
+            ' Rows with a_sid -1453 are listed along with the product's own features. With no row
+            ' the list is empty (CopyToDataTable takes no empty list).
             Dim gebeOzellik() As DataRow = OzellikDT.Select("a_sid IN(-1453," & Val(mrow(0).Item("a_sid")) & ")", "a_kod ,a_adi")
-            ButList1.DTX = gebeOzellik.CopyToDataTable
+            ButList1.DTX = If(gebeOzellik.Length = 0, OzellikDT.Clone, gebeOzellik.CopyToDataTable)
             ButList1.Yukle_0Sifir()
             ButList1.TextBox1.Text = mrow(0).Item("a_not")
             tcMenuListeleri.SelectedTabPage = tbUrunOzellik

@@ -5,7 +5,7 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module Ortam
-    Private ReadOnly Klasor As String = IO.Path.Combine(IO.Path.GetTempPath(), "adisyonpos-test")
+    Private ReadOnly Klasor As String = IO.Path.Combine(IO.Path.GetTempPath(), "adisyonpos-test-" & Diagnostics.Process.GetCurrentProcess().Id)
 
     ' A user with every permission, branch 1 with customer 1 as its default and banks 1 and 2,
     ' venues 1 and 2 with tables 1, 2 (venue 1) and 3 (venue 2), kitchen 1, and the products
