@@ -29,6 +29,7 @@ Public Class SinifTests
             Cevapla(Of FTerazi)(Sub(t)
                                     t.txtDeger.Text = "333" : Tikla(t.btnTamam)
                                     Sira = t.lblUrun.Tag
+                                    If Val(Sira) = 0 Then Exit Sub
                                     t.txtDeger.Text = "1.5" : Tikla(t.btnTamam)
                                 End Sub)
             Barkod(F)
