@@ -372,13 +372,13 @@ Partial Public Class Tahsilat
         ' Once something has been paid, the limit is the remaining balance. Before that, the limit
         ' is the bill total. Neither check applies when nothing remains.
         If Val(L_Odenen.Text) <> 0 Then
-            If Tsayi4.D_Deger > Val(L_Kalan.Text) And Val(L_Kalan.Text) > 0 Then
+            If Tsayi4.D_Deger > Kalan() And Kalan() > 0 Then
                 MKUTU("Kalan Ödeme Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi4.TextBox1.Text = 0
                 Exit Sub
             End If
         Else
-            If Tsayi4.D_Deger > Val(L_Tutar.Text) And Val(L_Kalan.Text) > 0 Then
+            If Tsayi4.D_Deger > Val(V_SIL(L_Tutar.Text)) And Kalan() > 0 Then
                 MKUTU("Fatura Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi4.TextBox1.Text = 0
                 Exit Sub
@@ -469,13 +469,13 @@ Partial Public Class Tahsilat
     Private Sub Tsayi9_xLANNOLIX_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Tsayi9.xLANNOLIX_LostFocus
 
         If Val(L_Odenen.Text) <> 0 Then
-            If Tsayi9.D_Deger > Val(L_Kalan.Text) And Val(L_Kalan.Text) > 0 Then
+            If Tsayi9.D_Deger > Kalan() And Kalan() > 0 Then
                 MKUTU("Kalan Ödeme Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi9.TextBox1.Text = 0
                 Exit Sub
             End If
         Else
-            If Tsayi9.D_Deger > Val(L_Tutar.Text) And Val(L_Kalan.Text) > 0 Then
+            If Tsayi9.D_Deger > Val(V_SIL(L_Tutar.Text)) And Kalan() > 0 Then
                 MKUTU("Fatura Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi9.TextBox1.Text = 0
                 Exit Sub
