@@ -58,10 +58,10 @@ Namespace eyaz
             Controls.Add(TextBox1)
         End Sub
 
-        ' The number typed; thousands separators are dropped before Val reads it.
+        ' The number typed, read as the library reads a formatted number.
         Public ReadOnly Property D_Deger As Double
             Get
-                Return Val(Replace(TextBox1.Text, Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator, ""))
+                Return Val(lannolix.V_SIL(TextBox1.Text))
             End Get
         End Property
 
