@@ -619,15 +619,11 @@ Partial Public Class Tahsilat
         Hesapla()
     End Sub
 
-    Private Sub LblKK1_Click(sender As Object, e As EventArgs) Handles lblKK1.Click
-        If Val(Label27.Tag) = 0 Then Exit Sub
-        Tsayi4.TextBox1.Text = Tsayi4.D_Deger + Kalan()
-        Hesapla()
-    End Sub
-
-    Private Sub LblKK2_Click(sender As Object, e As EventArgs) Handles lblKK2.Click
-        If Val(Label46.Tag) = 0 Then Exit Sub
-        Tsayi9.TextBox1.Text = Tsayi9.D_Deger + Kalan()
+    ' Card 1 (Tsayi4, bank Label27) or card 2 (Tsayi9, bank Label46) takes the remaining.
+    Private Sub LblKK_Click(sender As Object, e As EventArgs) Handles lblKK1.Click, lblKK2.Click
+        Dim Kart As eyaz.Tsayi = If(sender Is lblKK1, Tsayi4, Tsayi9)
+        If Val(If(sender Is lblKK1, Label27, Label46).Tag) = 0 Then Exit Sub
+        Kart.TextBox1.Text = Kart.D_Deger + Kalan()
         Hesapla()
     End Sub
 
