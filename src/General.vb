@@ -272,7 +272,7 @@ Module General
 
     ''' <summary>
     ''' Opens a new bill on table MasaId (a package when negative) for customer CariId, locked to this
-    ''' user, and returns its id. A table becomes full with this bill and its opening time.
+    ''' user, and returns its id. A table becomes full with this bill; an empty one gets its opening time.
     ''' </summary>
     Public Function Adisyon_Yeni(ByVal MasaId As Long, ByVal CariId As Long) As Long
         Dim AdisyonId As Long
@@ -280,7 +280,7 @@ Module General
                 New Object() {MasaId, TTAR.TR2UK(TTAR.TARIH()), Now.ToLongTimeString, Val(KUL.KOD), CariId, SubeLocal.Id})
         AdisyonId = NULN(SQL_TABLO("SELECT MAX(a_id) AS a_id FROM " & KUL.tfrm & "men_adisyonmas WHERE a_mid = @0", New Object() {MasaId}), 0, "a_id")
         If MasaId > 0 Then
-            SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_durum = @0, a_acsaat = @1, a_adsnosu = @2 WHERE a_id = @3",
+            SQL_KOS("UPDATE " & KUL.tfrm & "men_masa SET a_durum = @0, a_acsaat = CASE WHEN a_durum = @0 THEN a_acsaat ELSE @1 END, a_adsnosu = @2 WHERE a_id = @3",
                     New Object() {XL_DOLU, TTAR.TR2UK(TTAR.TARIH()) & " " & Now.ToShortTimeString, AdisyonId, MasaId})
         End If
         Return AdisyonId

@@ -511,7 +511,6 @@ Partial Public Class Tahsilat
         ' Forces a negative percentage. In Hesapla, −10% multiplies by 1.10, so 200 becomes 220
         ' and Tsayi7 gets −20.
         Tsayi11.TextBox1.Text = BIN * -1
-        Hesapla()
     End Sub
 
     Private Sub Label57_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeEksilt.Click
@@ -520,7 +519,6 @@ Partial Public Class Tahsilat
         FAT = Math.Abs(FAT)
         ' Forces the percentage back to positive.
         Tsayi11.TextBox1.Text = FAT * 1
-        Hesapla()
     End Sub
 
     ' The amount still to pay, as Hesapla last left it.

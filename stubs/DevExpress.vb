@@ -9,7 +9,6 @@ Namespace DevExpress.Utils
     Public Enum WordWrap
         [Default]
         Wrap
-        NoWrap
     End Enum
 
     ' Colours and font of a control. With an owner, setting Font, ForeColor or BackColor sets
@@ -94,9 +93,20 @@ Namespace DevExpress.Utils
             Visible = False
         End Sub
 
+        ' Shown large enough to hold every control in it, with a margin of 12: a control left of
+        ' its box first widens the panel, which brings a right-anchored one inside.
         Public Sub ShowPopup()
             Visible = True
             BringToFront()
+            For Each box As Control In Controls
+                For Each c As Control In box.Controls
+                    If c.Left < 0 Then Width -= c.Left
+                Next
+                For Each c As Control In box.Controls
+                    Width = Math.Max(Width, Width - box.Width + c.Right + 12)
+                    Height = Math.Max(Height, Height - box.Height + c.Bottom + 12)
+                Next
+            Next
         End Sub
 
         Public Sub HidePopup()
@@ -130,15 +140,10 @@ End Namespace
 Namespace DevExpress.Utils.Win
     Public Enum PopupToolWindowAnchor
         TopLeft
-        TopRight
-        Center
-        Manual
     End Enum
 
     Public Enum PopupToolWindowAnimation
         None
-        Slide
-        Fade
     End Enum
 End Namespace
 
@@ -154,12 +159,8 @@ Namespace DevExpress.XtraEditors.Controls
     Public Enum BorderStyles
         [Default]
         NoBorder
-        Simple
-        Flat
         HotFlat
         UltraFlat
-        Style3D
-        Office2003
     End Enum
 End Namespace
 

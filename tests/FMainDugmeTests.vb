@@ -168,7 +168,7 @@ Public Class FMainDugmeTests
 
     <Fact>
     Public Sub AdisyonListesi_IkinciAdisyonuAcar()
-        Veritabani(Ads7, Dolu1, "INSERT INTO F01_men_adisyonmas (a_id, a_mid, a_tarih, a_saat, a_durum) VALUES (8, 1, '2026-12-15', '12:30:00', 0)",
+        Veritabani(Ads7, Dolu1, "UPDATE F01_men_masa SET a_acsaat = '2026-12-15 12:00' WHERE a_id = 1", "INSERT INTO F01_men_adisyonmas (a_id, a_mid, a_tarih, a_saat, a_durum) VALUES (8, 1, '2026-12-15', '12:30:00', 0)",
                    Satir(1, 7, 1, 1, 60, ""), Satir(1, 8, 1, 2, 280, ""))
         Using F = Ana()
             MasaAc(F, 1)
@@ -179,6 +179,10 @@ Public Class FMainDugmeTests
             Assert.Equal("280.00 TL", F.lblToplam.Text)
             Assert.Equal(0L, Oku("SELECT a_kilit FROM F01_men_adisyonmas WHERE a_id = 7"))
             Assert.Equal(1L, Oku("SELECT a_kilit FROM F01_men_adisyonmas WHERE a_id = 8"))
+            ' A new bill on the full table: the table keeps its opening time, the header its order time no more.
+            Tikla(F.lblYeniAdisyon)
+            Assert.Equal({"9", ""}, {F.lblAdisyon.Text, F.lblSiparis.Text})
+            Assert.Equal("9 2026-12-15 12:00", Oku("SELECT a_adsnosu || ' ' || a_acsaat FROM F01_men_masa WHERE a_id = 1"))
         End Using
     End Sub
 

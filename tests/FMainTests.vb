@@ -52,8 +52,10 @@ Public Class FMainTests
             ' A line older than the wait limit (30 minutes) turns the table coral.
             SQL_KOS("UPDATE F01_men_adisyon SET a_saat = '08:00:00', a_tarih = '2026-01-01' WHERE a_mid = 1")
             SQL_KOS("UPDATE F01_men_masa SET a_durum = 'BİRLEŞİK' WHERE a_id = 2")
-            Tikla(F.pnlMekanlar.Controls(0))
+            Tikla(F.pnlMekanlar.Controls(2))
             Harita = F.PB1.Controls.OfType(Of xpmasa).ToDictionary(Function(m) m.LABEL_masa.Text)
+            ' Each full table counts "SS" from its own newest line.
+            Assert.NotEqual(Harita("M3").Label_ustsag.Text, Harita("M1").Label_ustsag.Text)
             Assert.Equal(Color.LightCoral, Harita("M1").BackColor)
             Assert.Equal(Color.Red, Harita("M2").BackColor)
 

@@ -148,6 +148,7 @@ Public Class TahsilatTests
                             Yaz(t)
                             t.Tsayi11.TextBox1.Text = "10"
                             Tikla(t.lblYuzdeArttir) ' -10%: 66 + 275 + 11.066 up to 11.07
+                            Tikla(t.lblIndirim)
                             Yaz(t)
                             t.Tsayi8.TextBox1.Text = "300"
                             Tikla(t.lblIndirim)
