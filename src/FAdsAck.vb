@@ -24,7 +24,7 @@ Public Class FAdsAck
 
         If Me.FormTur = "Adisyon" Then
             ' Doubled quotes keep the note inside the SQL literal.
-            sql = "UPDATE " & KUL.tfrm & "men_adisyonmas SET a_not ='" & txtAck.Text.Replace("'", "''") & "' WHERE a_id =" & Val(txtAck.Tag)
+            sql = "UPDATE " & KUL.tfrm & "men_adisyonmas SET a_not = N'" & txtAck.Text.Replace("'", "''") & "' WHERE a_id =" & Val(txtAck.Tag)
 
             If SQL_KOS(sql, False) = True Then
                 Me.Hide()

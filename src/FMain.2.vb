@@ -25,7 +25,7 @@ Partial Public Class FMain
 
         ' The panel stays hidden while buttons are rebuilt and is shown again after the loop.
         pnlPaket.Visible = False
-        pnlPaket.Controls.Clear()
+        Bosalt(pnlPaket)
 
         Dim newButWidth As Integer = CInt((pnlPaket.Size.Width - 18) / 6)
         ' The +1 counts the "YENI PAKET" button, so rows = Ceiling((orders + 1) / 6). For example,
@@ -90,9 +90,9 @@ Partial Public Class FMain
         SQL = ""
         SQL = "SELECT     SUM(a_tut - a_isktutar) AS Tutar"
         SQL = SQL & " FROM   " & KUL.tfrm & "men_adisyon"
-        ' This sums the net amount of every row with a negative a_mid, across all package bills.
-        SQL = SQL & " WHERE(a_mid < 0)"
-        Tablo3 = SQL_TABLO(SQL, "para", False, False, False)
+        ' This sums the net amount of the open lines of this branch's package bills.
+        SQL = SQL & " WHERE(a_mid < 0) AND (a_subeid = @0) AND (a_durum <> @1)"
+        Tablo3 = SQL_TABLO(SQL, New Object() {General.SubeLocal.Id, XL_Kapanan})
 
         ' For example, 1234.5 shows as "1,234.50".
         LblAdisyonToplam.Text = Format(NULD(Tablo3, 0, "Tutar"), "##,##.#0")
@@ -137,7 +137,7 @@ Partial Public Class FMain
 
             tcMasa.SelectedTabPage = tbHarita
             PB1.Visible = False
-            PB1.Controls.Clear()
+            Bosalt(PB1)
 
             Dim Tablo4 As New DataTable
             SQL = ""
@@ -156,7 +156,8 @@ Partial Public Class FMain
             Tablo2 = SQL_TABLO(SQL, "T", False, False, False)
 
             ' a_harita is used as an image file path. If it fails, a blank 100×100 bitmap keeps
-            ' the map usable, and the tables still get placed.
+            ' the map usable, and the tables still get placed. The previous image is released first.
+            If PB1.Image IsNot Nothing Then PB1.Image.Dispose()
             Try
                 PB1.Image = New Bitmap(NULA(Tablo4, 0, "a_harita"))
             Catch ex As Exception
@@ -236,7 +237,7 @@ Partial Public Class FMain
         Else
             tcMasa.SelectedTabPage = tbMasaListe
             pnlMasaListesi.Visible = False
-            pnlMasaListesi.Controls.Clear()
+            Bosalt(pnlMasaListesi)
 
             Dim newButWidth As Integer = CInt((pnlMasaListesi.Size.Width - 18) / 6)
             Dim newButHeigth As Integer = CInt((pnlMasaListesi.Size.Height - (Math.Ceiling((Tablo.Rows.Count + 1) / 6) * 3)) / Math.Ceiling((Tablo.Rows.Count + 1) / 6))
@@ -317,9 +318,9 @@ Partial Public Class FMain
         SQL = ""
         SQL = "SELECT     SUM(a_tut - a_isktutar) AS Tutar"
         SQL = SQL & " FROM   " & KUL.tfrm & "men_adisyon"
-        ' This sums the net amount of every row with a positive a_mid, i.e. table bills.
-        SQL = SQL & " WHERE(a_mid > 0)"
-        TopTablo = SQL_TABLO(SQL, "para", False, False, False)
+        ' This sums the net amount of the open lines of this branch's table bills.
+        SQL = SQL & " WHERE(a_mid > 0) AND (a_subeid = @0) AND (a_durum <> @1)"
+        TopTablo = SQL_TABLO(SQL, New Object() {General.SubeLocal.Id, XL_Kapanan})
 
         LblAdisyonToplam.Text = Format(NULD(TopTablo, 0, "Tutar"), "##,##.#0")
     End Sub
@@ -464,6 +465,14 @@ Partial Public Class FMain
         End If
         lblToplam.Text = Format(toplamtut, "##,###.#0") + " TL"
         ButPan1.Focus()
+    End Sub
+
+    ' Takes every control off Alan and disposes it, with the font a grid button was given.
+    Private Sub Bosalt(ByVal Alan As Control)
+        For Each c As Control In Alan.Controls.Cast(Of Control).ToArray()
+            If TypeOf c Is SimpleButton Then c.Font.Dispose()
+            c.Dispose()
+        Next
     End Sub
 #Enable Warning IDE1006 ' Naming Styles
 End Class

@@ -65,7 +65,7 @@ Partial Public Class FMain
             ' the moved bill's date plus the first 8 characters of lblASaat, which must hold at
             ' least 8 characters or Substring throws.
             If tdata1.Rows.Count = 0 Then
-                SORGU = SORGU & " UPDATE " & KUL.tfrm & "men_masa SET a_durum ='" & XL_DOLU & "' , a_adsbas=0, a_adsnosu=" & Val(lblAdisyon.Text) & ", a_acsaat = '" & TTAR.TR2UK(NULA(tdata, 0, "a_tarih")) & " " & lblASaat.Text.Substring(0, 8) & "'  WHERE a_id =" & FKartlar.K_ID & "
+                SORGU = SORGU & " UPDATE " & KUL.tfrm & "men_masa SET a_durum ='" & XL_DOLU & "' , a_adsbas=0, a_adsnosu=" & Val(lblAdisyon.Text) & ", a_acsaat = '" & TTAR.TR2UK(tdata.Select("a_id = " & Val(lblAdisyon.Text))(0)("a_tarih")) & " " & lblASaat.Text.Substring(0, 8) & "'  WHERE a_id =" & FKartlar.K_ID & "
 "
             End If
             SORGU = SORGU & " COMMIT
@@ -168,6 +168,7 @@ Partial Public Class FMain
                     pnlMiktar.Visible = False
                     pnlPorsiyon.Visible = False
                 End With
+                BarkodT.Dispose()
         End Select
 
 
@@ -344,6 +345,7 @@ Partial Public Class FMain
                     AdisyonUrunSil(Val(mrow(0).Item("a_sira")), 1, FKartlar.K_ID)
                 End If
             End If
+            FKartlar.Dispose()
         End If
 
         MasaUrunYukle()

@@ -171,10 +171,14 @@ Module General
 
                         DTSR = SQL_TABLO(sq, "T", False, False, False)
                         ' When no candidate kitchen has pending lines, the first mapped kitchen is
-                        ' returned.
+                        ' returned. A candidate with no pending lines is absent from DTSR and idle,
+                        ' so it comes before every loaded one.
                         If DTSR.Rows.Count = 0 Then
                             Return NULA(DTMut, 0, "a_mid")
                         Else
+                            For MId = 0 To DTMut.Rows.Count - 1
+                                If DTSR.Select("a_mutfakid = " & NULN(DTMut, MId, "a_mid")).Length = 0 Then Return NULN(DTMut, MId, "a_mid")
+                            Next
                             Return NULA(DTSR, 0, "a_mutfakid")
                         End If
                     End If
@@ -238,10 +242,11 @@ Module General
         sq = sq & " " & SIRA & ", "
         sq = sq & " " & StokID & ", "
         sq = sq & " " & Adet & ", "
-        sq = sq & " " & Porsiyon & ", "
-        sq = sq & " " & TOPSUURE & ", "
-        sq = sq & " " & BrmFiy & ", "
-        sq = sq & " " & TOPSUURE * BrmFiy & ", "
+        ' Fractional numbers go in as parameters, whatever the culture's decimal separator.
+        sq = sq & " @0, "
+        sq = sq & " @1, "
+        sq = sq & " @2, "
+        sq = sq & " @3, "
         sq = sq & " '" & TTAR.TR2UK(TTAR.TARIH()) & "', "
         sq = sq & " '" & Now.ToLongTimeString & "', "
         sq = sq & " " & Val(KUL.KOD) & ","
@@ -254,14 +259,14 @@ Module General
         sq = sq & " " & MutfakID & " ,"
         sq = sq & " " & RezervasyonID & " ,"
         sq = sq & " 0 ,"
-        sq = sq & " " & IskOran & " ,"
-        sq = sq & " " & IskTutar & ", "
+        sq = sq & " @4 ,"
+        sq = sq & " @5, "
         sq = sq & " " & MasterID & " ,"
         sq = sq & "    0  ,"
         sq = sq & " " & RefSira & "   "
         sq = sq & " )"
 
-        If SQL_KOS(sq, False) Then
+        If SQL_KOS(sq, New Object() {Porsiyon, TOPSUURE, BrmFiy, TOPSUURE * BrmFiy, IskOran, IskTutar}) Then
             Return True
         Else
             Return False
@@ -327,9 +332,9 @@ Module General
             fiy = DFB.RET_Fiyat
             iskf = DFB.RET_Fiyat_Isk
             ' A discount is taken only for items that are not scale barcodes. Example: price 50
-            ' and discounted price 45 give IskTutar 5, and ISKORAN is also 5.
+            ' and discounted price 45 give IskTutar 5 and ISKORAN 10 (percent of the price).
             If ST_KART.SKART.S103_a_bartip <> Sozlukde_Bul("TERAZİ", L_LISAN) Then
-                ISKORAN = ((fiy - iskf) * 100) / 100
+                ISKORAN = If(fiy = 0, 0, ((fiy - iskf) * 100) / fiy)
                 IskTutar = (fiy - iskf)
             Else
                 If ST_KART.SKART.S03_birim <> "KG" Then

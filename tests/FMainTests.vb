@@ -42,17 +42,21 @@ Public Class FMainTests
                    "UPDATE F01_men_masa SET a_durum = 'DOLU', a_kisisay = 4 WHERE a_id IN (1, 2, 3)",
                    "UPDATE F01_men_masa SET a_adsbas = 1 WHERE a_id = 2",
                    "INSERT INTO F01_men_adisyonmas (a_id, a_mid, a_durum) VALUES (7, 1, 0), (8, 2, 0), (9, 3, 0)",
-                   Satir(1, 7, 1, 1, 60, ""), Satir(2, 8, 1, 1, 40, ""), Satir(3, 9, 1, 1, 15, ""), Simdi)
+                   Satir(1, 7, 1, 1, 60, ""), Satir(2, 8, 1, 1, 40, ""), Satir(3, 9, 1, 1, 15, ""), Simdi,
+                   Satir(1, 6, 2, 1, 500, ""), "UPDATE F01_men_adisyon SET a_durum = 'KAPANAN' WHERE a_master_id = 6",
+                   Satir(4, 10, 1, 1, 1000, ""), "UPDATE F01_men_adisyon SET a_subeid = 2 WHERE a_mid = 4")
         Using F = Ana()
             Dim Harita = F.PB1.Controls.OfType(Of xpmasa).ToDictionary(Function(m) m.LABEL_masa.Text)
             Assert.Equal(Color.Yellow, Harita("M1").BackColor)
             Assert.Equal(Color.LightSkyBlue, Harita("M2").BackColor)
             Assert.Equal("Ali", Harita("M1").xp_bilgi.Text)
+            ' The total counts the open lines of this branch alone.
             Assert.Equal("115.00", F.LblAdisyonToplam.Text)
             ' A line older than the wait limit (30 minutes) turns the table coral.
             SQL_KOS("UPDATE F01_men_adisyon SET a_saat = '08:00:00', a_tarih = '2026-01-01' WHERE a_mid = 1")
             SQL_KOS("UPDATE F01_men_masa SET a_durum = 'BİRLEŞİK' WHERE a_id = 2")
             Tikla(F.pnlMekanlar.Controls(2))
+            Assert.True(Harita("M1").IsDisposed)
             Harita = F.PB1.Controls.OfType(Of xpmasa).ToDictionary(Function(m) m.LABEL_masa.Text)
             ' Each full table counts "SS" from its own newest line.
             Assert.NotEqual(Harita("M3").Label_ustsag.Text, Harita("M1").Label_ustsag.Text)
@@ -67,6 +71,7 @@ Public Class FMainTests
             Assert.Equal(Color.Maroon, Izgara(1).ForeColor)
             SQL_KOS("UPDATE F01_men_masa SET a_durum = 'DOLU' WHERE a_id = 2")
             Tikla(F.pnlMekanlar.Controls(2))
+            Assert.True(Izgara(0).IsDisposed)
             Assert.Equal(Color.Green, F.pnlMasaListesi.Controls(1).ForeColor)
             Assert.Equal("115.00", F.LblAdisyonToplam.Text)
         End Using
@@ -75,16 +80,20 @@ Public Class FMainTests
     <Fact>
     Public Sub Paketler_AcikPaketAdisyonlari()
         Veritabani("INSERT INTO F01_men_adisyonmas (a_id, a_mid, a_saat, a_durum) VALUES (7, -5, '12:30:00', 0)",
-                   Satir(-5, 7, 1, 1, 60, "*"), "UPDATE F01_men_adisyon SET a_yer = 'PAKET', a_cid = 2")
+                   Satir(-5, 7, 1, 1, 60, "*"), Satir(-6, 6, 1, 1, 500, ""), Satir(-8, 8, 1, 1, 1000, "*"), "UPDATE F01_men_adisyon SET a_yer = 'PAKET', a_cid = 2",
+                   "UPDATE F01_men_adisyon SET a_durum = 'KAPANAN' WHERE a_mid = -6", "UPDATE F01_men_adisyon SET a_subeid = 2 WHERE a_mid = -8")
         Using F = Ana()
             Tikla(F.pnlMekanlar.Controls(3))
             Assert.Equal(F.tbPaket, F.tcMasa.SelectedTabPage)
             Assert.Equal({"YENI PAKET", "7" & vbCrLf & "Ayşe" & vbCrLf & vbCrLf & "60.00 TL"}, F.pnlPaket.Controls.Cast(Of Control).Select(Function(c) c.Text).ToArray)
+            Assert.Equal("60.00", F.LblAdisyonToplam.Text)
+            Dim Eski As Control = F.pnlPaket.Controls(1)
             Tikla(F.pnlPaket.Controls(1))
             Assert.Equal("7", F.lblAdisyon.Text)
             Assert.Equal(-5L, F.lblMasa.Tag)
             ' A new package gets a new negative id of its own.
             Tikla(F.pnlMekanlar.Controls(3))
+            Assert.True(Eski.IsDisposed)
             Tikla(F.pnlPaket.Controls(0))
             Assert.InRange(Val(F.lblMasa.Tag), -1000059, -1)
             Assert.NotEqual(-1453, Val(F.lblMasa.Tag))
@@ -129,9 +138,16 @@ Public Class FMainTests
             Dim Ads As Long = Oku("SELECT a_id FROM F01_men_adisyonmas WHERE a_mid = 1 AND a_durum = 0")
             Assert.Equal(Ads.ToString, F.lblAdisyon.Text)
             Assert.Equal("DOLU", Oku("SELECT a_durum FROM F01_men_masa WHERE a_id = 1"))
-            Dim dt = SQL_TABLO("SELECT a_yildiz, a_sid, a_brf, a_tut, a_isktutar, a_mutfakid, a_cid FROM F01_men_adisyon WHERE a_master_id = " & Ads)
-            Assert.Equal(New Object() {"*", 2L, 280.0, 280.0, 30.0, 1L, 1L}, dt.Rows.Cast(Of DataRow).Single.ItemArray)
+            Dim dt = SQL_TABLO("SELECT a_yildiz, a_sid, a_brf, a_tut, a_isktutar, a_iskoran, a_mutfakid, a_cid FROM F01_men_adisyon WHERE a_master_id = " & Ads)
+            Assert.Equal(New Object() {"*", 2L, 280.0, 280.0, 30.0, 3000 / 280, 1L, 1L}, dt.Rows.Cast(Of DataRow).Single.ItemArray)
             Assert.Equal(1, F.lbUrunListesi.Items.Count)
+            ' Where the decimal separator is a comma, fractional numbers still go in.
+            Dim Kultur = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
+            Dim Eklendi As Boolean = AdsUrunEkle("*", 1, 2, 1, 0.5, 280, "", XL_Bekleyen, 1, 1, "PORSİYON", 10.5, 14.5, 0, Ads)
+            Threading.Thread.CurrentThread.CurrentCulture = Kultur
+            Assert.True(Eklendi)
+            Assert.Equal("0.5 140 10.5 14.5", String.Join(" ", SQL_TABLO("SELECT a_porsiyon, a_tut, a_iskoran, a_isktutar FROM F01_men_adisyon WHERE a_sira = 2", New Object() {}).Rows(0).ItemArray))
         End Using
     End Sub
 
@@ -203,6 +219,7 @@ Public Class FMainTests
         ' With several kitchens the least loaded one wins: kitchen 1 holds 2 x 5 waiting, kitchen 2 none.
         SQL_KOS(Satir(1, 7, 1, 1, 60, "*"))
         SQL_KOS("UPDATE F01_men_adisyon SET a_mik = 2, a_mutfakid = 1")
+        Assert.Equal(2, MUTFAK_BUL(4, 1))
         SQL_KOS(Satir(1, 7, 2, 1, 60, "*"))
         SQL_KOS("UPDATE F01_men_adisyon SET a_mik = 1, a_mutfakid = 2 WHERE a_sira = 2")
         Assert.Equal(2, MUTFAK_BUL(4, 1))
