@@ -70,61 +70,61 @@ Partial Public Class Tahsilat
         Dim NAKIT As Double = 0
         Dim KK As Double = 0
         Dim HEDIYE As Double = 0
-        Dim Bsoft As Double = 0
-        Dim BIND As Double = 0
-        Dim MafiDegeri As Double = 0
-        Dim BIND_TOPLAM_KDVSIZ As Double
+        Dim IskTutar As Double = 0
+        Dim HedefTutar As Double = 0
+        Dim IskOran As Double = 0
+        Dim YeniToplam As Double
         ' Restores the raw bill total from Tag, so each recalculation starts from the undiscounted
         ' sum and not from the last result.
         L_Tutar.Text = L_Tutar.Tag
 
         G_TUTAR = Val(V_SIL(L_Tutar.Tag))
 
-        MafiDegeri = Tsayi11.D_Deger
+        IskOran = Tsayi11.D_Deger
 
-        If MafiDegeri <> 0 Then 'TOPLAM MATRAH'TAN İNDİRİM YAPIYORUM
-            BIND_TOPLAM_KDVSIZ = 0
+        If IskOran <> 0 Then 'TOPLAM MATRAH'TAN İNDİRİM YAPIYORUM
+            YeniToplam = 0
             For L5 As Integer = 0 To GELEN.Rows.Count - 1 'YENİ MATRAH
                 Dim FIYAT As Double = NULD(GELEN, L5, "a_fiyat")
                 Dim KDV As Double = NULD(GELEN, L5, "a_kdvoran")
                 Dim MIK As Double = NULD(GELEN, L5, "a_mik")
                 ' Strips VAT from the unit price, applies the percentage, then adds VAT back.
                 ' Example: MIK 2, FIYAT 118, KDV 18 gives 2 × 100 × 0.90 × 1.18 = 212.40 at 10%.
-                Dim ARA As Double = ((MIK * (FIYAT / (1 + (KDV / 100)))) * (1 - (MafiDegeri / 100)) * (1 + (KDV / 100)))
+                Dim ARA As Double = ((MIK * (FIYAT / (1 + (KDV / 100)))) * (1 - (IskOran / 100)) * (1 + (KDV / 100)))
                 Dim YVR As Double = Math.Round(ARA, 2)
                 ' Math.Round may round down (it also rounds midpoints to even). Adding a cent then
                 ' moves the line to the next cent up, so 212.404 becomes 212.41.
                 If ARA > YVR Then
                     YVR += 0.01
                 End If
-                BIND_TOPLAM_KDVSIZ += YVR
+                YeniToplam += YVR
             Next
             ' The percentage becomes an amount discount in Tsayi7: the old total minus the new
             ' one. Tsayi11 is then cleared, so a later recalculation does not apply the percentage
             ' again.
-            Tsayi7.TextBox1.Text = Math.Round(G_TUTAR - BIND_TOPLAM_KDVSIZ, 2)
+            Tsayi7.TextBox1.Text = Math.Round(G_TUTAR - YeniToplam, 2)
             Tsayi11.TextBox1.Text = "0"
         End If
 
         ' Tsayi7 is read only after the percentage block above has written to it, so that discount
         ' is already included here.
-        Bsoft = Tsayi7.D_Deger
-        BIND = Tsayi8.D_Deger
+        IskTutar = Tsayi7.D_Deger
+        HedefTutar = Tsayi8.D_Deger
         Digers = Tsayi10.D_Deger
 
-        ' A nonzero Tsayi8 is the total the bill should come to. Bsoft becomes the gap, so G_TUTAR
-        ' ends equal to it. Example: 250 with 200 gives a discount of 50. It replaces any amount
-        ' already in Tsayi7.
-        If BIND <> 0 Then
-            Bsoft = Math.Round(G_TUTAR - BIND, 2)
-            G_TUTAR = Math.Round(G_TUTAR - Bsoft, 2)
-            BIND = 0
+        ' A nonzero Tsayi8 is the total the bill should come to. IskTutar becomes the gap, so
+        ' G_TUTAR ends equal to it. Example: 250 with 200 gives a discount of 50. It replaces any
+        ' amount already in Tsayi7.
+        If HedefTutar <> 0 Then
+            IskTutar = Math.Round(G_TUTAR - HedefTutar, 2)
+            G_TUTAR = Math.Round(G_TUTAR - IskTutar, 2)
+            HedefTutar = 0
             ' Keeping the gap in Tsayi7 and clearing Tsayi8 lets the next recalculation take the
             ' else branch and still arrive at 200.
-            Tsayi7.TextBox1.Text = Bsoft
+            Tsayi7.TextBox1.Text = IskTutar
             Tsayi8.TextBox1.Text = 0
         Else
-            G_TUTAR = Math.Round(G_TUTAR - Bsoft, 2)
+            G_TUTAR = Math.Round(G_TUTAR - IskTutar, 2)
         End If
 
 
@@ -133,7 +133,7 @@ Partial Public Class Tahsilat
         HEDIYE = Tsayi6.D_Deger
 
         For A As Integer = 0 To ListBox1.Items.Count - 1
-            ' The columns come from the layout built in Label4_Click. It writes 12 + 10 + 10 = 32
+            ' The columns come from the layout built in LblNakit_Click. It writes 12 + 10 + 10 = 32
             ' characters before the converted amount, so changing any width there shifts this
             ' read.
             ODENEN += Val(V_SIL(ListBox1.Items(A).ToString.Substring(32, 10).Trim))
@@ -166,7 +166,7 @@ Partial Public Class Tahsilat
             ' Remaining balance divided by the rate of the selected currency. Example: 300
             ' remaining at a rate of 30 gives 10. The label text is parsed as formatted.
             Tsayi1.TextBox1.Text = CDbl(L_Kalan.Text) / doviz_kuru(Val(Label16.Tag), TTAR.TARIH)
-            Label4_Click(sender, e)
+            LblNakit_Click(sender, e)
             Hesapla()
 
             If Tekrar = True Then
@@ -342,18 +342,18 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblNakit.Click
+    Private Sub LblNakit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblNakit.Click
         ' A zero amount adds no line.
         If Tsayi1.D_Deger = 0 Then Exit Sub
-        Dim GELEN As String
+        Dim Satir As String
         ' Drops the last 4 characters of Label16.Text, so the text must be at least 4 characters
         ' long. The widths set here must match the read in Hesapla.
-        GELEN = Yasla(Label16.Text.Substring(0, Label16.Text.Length - 4), 12, "SOL")
-        GELEN = GELEN & Yasla(Format(Tsayi1.D_Deger, "##,###.#0"), 10, "SAG")
-        GELEN = GELEN & Yasla(doviz_kuru(Val(Label16.Tag), TTAR.TARIH), 10, "SAG")
-        GELEN = GELEN & Yasla(Format(Tsayi1.D_Deger * doviz_kuru(Val(Label16.Tag), TTAR.TARIH), "##,###.#0"), 9, "SAG")
-        GELEN = GELEN & Yasla(Label16.Tag, 20, "SAG")
-        ListBox1.Items.Add(GELEN)
+        Satir = Yasla(Label16.Text.Substring(0, Label16.Text.Length - 4), 12, "SOL")
+        Satir = Satir & Yasla(Format(Tsayi1.D_Deger, "##,###.#0"), 10, "SAG")
+        Satir = Satir & Yasla(doviz_kuru(Val(Label16.Tag), TTAR.TARIH), 10, "SAG")
+        Satir = Satir & Yasla(Format(Tsayi1.D_Deger * doviz_kuru(Val(Label16.Tag), TTAR.TARIH), "##,###.#0"), 9, "SAG")
+        Satir = Satir & Yasla(Label16.Tag, 20, "SAG")
+        ListBox1.Items.Add(Satir)
         Tsayi1.TextBox1.Text = 0
         Hesapla()
     End Sub
@@ -440,7 +440,7 @@ Partial Public Class Tahsilat
 
     End Sub
 
-    Private Sub Label50_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label52.Click
+    Private Sub Label52_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label52.Click
         Dim F As New Kartlar With {.KTUR = "PERSONEL"}
         F.ShowDialog()
         If F.K_ID <> 0 Then
@@ -504,21 +504,15 @@ Partial Public Class Tahsilat
         Tsayi11.TextBox1.SelectAll()
     End Sub
 
-    Private Sub Label53_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeArttir.Click
-        Dim BIN As Double = 0
-        BIN = Tsayi11.D_Deger
-        BIN = Math.Abs(BIN)
+    Private Sub LblYuzdeArttir_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeArttir.Click
         ' Forces a negative percentage. In Hesapla, −10% multiplies by 1.10, so 200 becomes 220
         ' and Tsayi7 gets −20.
-        Tsayi11.TextBox1.Text = BIN * -1
+        Tsayi11.TextBox1.Text = Math.Abs(Tsayi11.D_Deger) * -1
     End Sub
 
-    Private Sub Label57_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeEksilt.Click
-        Dim FAT As Double = 0
-        FAT = Tsayi11.D_Deger
-        FAT = Math.Abs(FAT)
+    Private Sub LblYuzdeEksilt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblYuzdeEksilt.Click
         ' Forces the percentage back to positive.
-        Tsayi11.TextBox1.Text = FAT * 1
+        Tsayi11.TextBox1.Text = Math.Abs(Tsayi11.D_Deger)
     End Sub
 
     ' The amount still to pay, as Hesapla last left it.
@@ -556,7 +550,7 @@ Partial Public Class Tahsilat
                               P(Tur) & ", " & P(Doviz) & ", " & P(Banka) & ", " & P(Miktar) & ", " & P(Kur) & ", " & P(TL) & ")" & vbCrLf
                     End Sub
         ' A cash line holds the currency's name, the amount, the rate, the TL value and the
-        ' currency's id in the widths Label4_Click writes.
+        ' currency's id in the widths LblNakit_Click writes.
         For Each Satir As String In ListBox1.Items
             Odeme("NAKIT", Val(Satir.Substring(41)), 0, Val(V_SIL(Satir.Substring(12, 10))), Val(Satir.Substring(22, 10)), Val(V_SIL(Satir.Substring(32, 10))))
         Next
