@@ -5,7 +5,7 @@ Imports lannolix.eyazdll4
 Partial Public Class FMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private Sub FMain_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles pnlMekanlar.Resize
+    Private Sub PnlMekanlar_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles pnlMekanlar.Resize
         Dim GenisPan As Integer
         Dim sira As Integer = 0
         If pnlMekanlar.Controls.Count = 0 Then Exit Sub
@@ -14,12 +14,11 @@ Partial Public Class FMain
         GenisPan = CInt(pnlMekanlar.Size.Width / pnlMekanlar.Controls.Count)
         Dim Mek() As DevExpress.XtraEditors.SimpleButton = pnlMekanlar.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton).ToArray
         For Each MP As DevExpress.XtraEditors.SimpleButton In Mek
-            CType(MP, Control).Size = New Size(GenisPan, 56)
-            CType(MP, Control).Location = New Point(GenisPan * sira + 3, 3)
+            MP.Size = New Size(GenisPan, 56)
+            MP.Location = New Point(GenisPan * sira + 3, 3)
             sira += 1
         Next
-        Dim Mekan() As DevExpress.XtraEditors.SimpleButton = pnlMekanlar.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton).ToArray
-        For Each MP As DevExpress.XtraEditors.SimpleButton In Mekan
+        For Each MP As DevExpress.XtraEditors.SimpleButton In Mek
             ' After the layout, clicking the selected venue's button again reloads its tables at
             ' the new size.
             If MP.Text = SeciliMekan Then
@@ -241,8 +240,8 @@ Partial Public Class FMain
             btnMiktarGiris.Visible = True
             ' Rows with a_sid -1453 are listed along with the product's own features. With no row
             ' the list is empty (CopyToDataTable takes no empty list).
-            Dim gebeOzellik() As DataRow = OzellikDT.Select("a_sid IN(-1453," & Val(mrow(0).Item("a_sid")) & ")", "a_kod ,a_adi")
-            ButList1.DTX = If(gebeOzellik.Length = 0, OzellikDT.Clone, gebeOzellik.CopyToDataTable)
+            Dim Ozellikler() As DataRow = OzellikDT.Select("a_sid IN(-1453," & Val(mrow(0).Item("a_sid")) & ")", "a_kod ,a_adi")
+            ButList1.DTX = If(Ozellikler.Length = 0, OzellikDT.Clone, Ozellikler.CopyToDataTable)
             ButList1.Yukle_0Sifir()
             ButList1.TextBox1.Text = mrow(0).Item("a_not")
             tcMenuListeleri.SelectedTabPage = tbUrunOzellik

@@ -198,7 +198,7 @@ Module General
         Dim sq As String
         Dim DT, SIRADT As New DataTable
         Dim SIRA As Long
-        Dim TOPSUURE As Double = 0
+        Dim Miktar As Double = 0
         Dim MasaDurum As String = XL_MasaAdisyon
         ' -1453 is the marker UrunBulEkle sends for scale items sold by KG. Such a line is stored
         ' with portion 0.
@@ -207,7 +207,7 @@ Module General
         End If
         ' a_mik = Adet × Porsiyon, and a_tut = a_mik × BrmFiy. Example: 2 × 1.5 = 3, and 3 × 40 =
         ' 120.
-        TOPSUURE = Adet * Porsiyon
+        Miktar = Adet * Porsiyon
         If MasaId < 0 Then
             MasaDurum = XL_PaketAdisyon
         End If
@@ -266,7 +266,7 @@ Module General
         sq = sq & " " & RefSira & "   "
         sq = sq & " )"
 
-        If SQL_KOS(sq, New Object() {Porsiyon, TOPSUURE, BrmFiy, TOPSUURE * BrmFiy, IskOran, IskTutar}) Then
+        If SQL_KOS(sq, New Object() {Porsiyon, Miktar, BrmFiy, Miktar * BrmFiy, IskOran, IskTutar}) Then
             Return True
         Else
             Return False

@@ -1,14 +1,14 @@
 Public Class pButton
 
     Public Event XLB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-    Private newPropertyValue As String
+    Private TipKodu As String
     Private Txt As String
     Public Property Tip() As String
         Get
-            Return newPropertyValue
+            Return TipKodu
         End Get
         Set(ByVal value As String)
-            newPropertyValue = value
+            TipKodu = value
         End Set
     End Property
     Public Property Metin() As String
