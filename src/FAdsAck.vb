@@ -64,7 +64,7 @@ Public Class FAdsAck
         Else
             Dim sqlEk As String
             Dim s() As String = txtAck.Tag.ToString.Split(","c)
-            Dim ses As DataTable = New DataTable
+            Dim ses As DataTable
 
             sqlEk = "SELECT a_not FROM " & KUL.tfrm & "men_adisyon"
             sqlEk &= " WHERE a_mid =" & Val(s(0))

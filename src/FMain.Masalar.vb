@@ -9,7 +9,7 @@ Partial Public Class FMain
 
     Private Sub PaketGetir()
         Dim SQL As String
-        Dim Tablo As New DataTable
+        Dim Tablo As DataTable
         SQL = ""
         SQL = SQL & "SELECT " & vbNewLine
         SQL = SQL & "  ADS.a_mid, ADS.a_cid, CARI.a_kod As a_ckod, CARI.a_adi As a_cadi, CARI.a_ftel As Telefon, " & vbNewLine
@@ -86,7 +86,7 @@ Partial Public Class FMain
 
         pnlPaket.Visible = True
 
-        Dim Tablo3 As New DataTable
+        Dim Tablo3 As DataTable
         SQL = ""
         SQL = "SELECT     SUM(a_tut - a_isktutar) AS Tutar"
         SQL = SQL & " FROM   " & KUL.tfrm & "men_adisyon"
@@ -113,8 +113,8 @@ Partial Public Class FMain
         End If
 
         Dim SQL As String = ""
-        Dim Tablo As New DataTable
-        Dim Tablo2 As New DataTable
+        Dim Tablo As DataTable
+        Dim Tablo2 As DataTable
         Dim i As Integer = 0
         Dim GecenDk As Integer = 0
         SQL = ""
@@ -139,7 +139,7 @@ Partial Public Class FMain
             PB1.Visible = False
             Bosalt(PB1)
 
-            Dim Tablo4 As New DataTable
+            Dim Tablo4 As DataTable
             SQL = ""
             SQL = "SELECT a_id, a_kod, a_adi, a_harita"
             SQL = SQL & " FROM " & KUL.tfrm & "men_masayer"
@@ -314,7 +314,7 @@ Partial Public Class FMain
 
         End If
 
-        Dim TopTablo As New DataTable
+        Dim TopTablo As DataTable
         SQL = ""
         SQL = "SELECT     SUM(a_tut - a_isktutar) AS Tutar"
         SQL = SQL & " FROM   " & KUL.tfrm & "men_adisyon"
@@ -351,15 +351,14 @@ Partial Public Class FMain
             End Try
         End If
 
-        Dim Tablo4 As New DataTable
-        Dim Tablo5 As New DataTable
+        Dim Tablo4 As DataTable
+        Dim Tablo5 As DataTable
 
         ' Both views set iz from the sender's text (a map table's name label, or the button). A new
         ' package id is made here, and it replaces the button's Tag value.
         If iz = "YENI PAKET" Then
             Dim yenimid = 0
             Do
-                Tablo5 = New DataTable
                 ' This picks a random negative id between -1 and -1000059 (1..1000000 plus 0..59
                 ' seconds). The loop repeats until no men_adisyon row uses that a_mid.
                 yenimid = Int((1000000 * Rnd()) + 1)
@@ -427,7 +426,7 @@ Partial Public Class FMain
     ''' </summary>
     Private Sub MasaUrunYukle()
         Dim SQL As String
-        Dim Tablo As New DataTable
+        Dim Tablo As DataTable
         Dim toplamtut As Double = 0
         ' The subquery totals a_tut per a_sira, and the join puts that total on each row. a_miktar
         ' shows adet, then porsiyon, with nulls as 0.

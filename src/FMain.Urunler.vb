@@ -41,8 +41,6 @@ Partial Public Class FMain
         If FKartlar.K_ID Then
             Dim tdata, tdata1 As DataTable
             Dim SORGU As String
-            tdata = New DataTable
-            tdata1 = New DataTable
             ' Both lookups run before the move, so the counts describe the tables as they were.
             tdata = SQL_TABLO("SELECT a_id , a_tarih FROM " & KUL.tfrm & "men_adisyonmas WHERE a_mid=" & Val(lblMasa.Tag) & " AND a_durum=0", "T")
             tdata1 = SQL_TABLO("SELECT a_id FROM " & KUL.tfrm & "men_adisyonmas WHERE a_mid=" & FKartlar.K_ID & " AND a_durum=0", "T")
@@ -116,7 +114,7 @@ Partial Public Class FMain
                 pnlPorsiyon.Visible = False
             Case "M"
 
-                Dim dtMulti1 As New DataTable
+                Dim dtMulti1 As DataTable
                 Dim SQL1 As String = ""
                 SQL1 = "SELECT " & KUL.tfrm & "men_menudet.a_id, " & KUL.tfrm & "men_menudet.a_sid, " & KUL.tfrm & "stok.a_adi, " & KUL.tfrm & "men_menudet.a_mik, " & KUL.tfrm & "men_menudet.a_fiyat, "
                 SQL1 = SQL1 & " " & KUL.tfrm & "men_menudet.a_fiyat * " & KUL.tfrm & "men_menudet.a_mik AS a_tutar , 0 as a_mufakId"
@@ -175,7 +173,6 @@ Partial Public Class FMain
 
     Private Sub UrunDetay()
         Dim tdata As DataTable
-        tdata = New DataTable
         tdata = lbUrunListesi.DataSource
 
         Dim mrow() As DataRow = tdata.Select("a_sira =" & lbUrunListesi.SelectedValue)
@@ -263,7 +260,6 @@ Partial Public Class FMain
         End Try
 
         Dim tdata As DataTable
-        tdata = New DataTable
         tdata = lbUrunListesi.DataSource
         Dim mrow() As DataRow = tdata.Select("a_sira =" & lbUrunListesi.SelectedValue)
         If mrow.Length = 0 Then Exit Sub
@@ -301,7 +297,6 @@ Partial Public Class FMain
             Satirsira = -1
         End Try
         Dim tdata As DataTable
-        tdata = New DataTable
         tdata = lbUrunListesi.DataSource
         Dim mrow() As DataRow = tdata.Select("a_sira =" & lbUrunListesi.SelectedValue)
         If mrow.Length = 0 Then Exit Sub

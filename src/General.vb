@@ -114,10 +114,9 @@ Module General
     Public Function MUTFAK_BUL(ByVal STK As Long, ByVal Masa_Id As Long) As Integer
         Dim sq As String = ""
         Dim MId As Integer = 0
-        Dim MasaYerT As New DataTable
-        Dim DTMif As New DataTable
-        Dim DTMut As New DataTable
-        Dim DTSR As New DataTable
+        Dim DTMif As DataTable
+        Dim DTMut As DataTable
+        Dim DTSR As DataTable
         Dim TMUT As String = ""
         sq = "Select UMUT.a_mid"
         sq = sq & " FROM " & KUL.tfrm & "men_urunmutfak AS UMUT INNER JOIN"
@@ -196,7 +195,7 @@ Module General
     ''' </summary>
     Public Function AdsUrunEkle(ByVal Yildiz As String, ByVal MasaId As Long, ByVal StokID As Long, ByVal Adet As Integer, ByVal Porsiyon As Double, ByVal BrmFiy As Double, ByVal UrunNot As String, ByVal UrunDurum As String, ByVal CariID As Long, ByVal MutfakID As Long, ByVal UrunBirim As String, ByVal IskOran As Double, ByVal IskTutar As Double, ByVal RezervasyonID As Long, ByVal MasterID As Integer, Optional ByVal RefSira As Integer = 0) As Boolean
         Dim sq As String
-        Dim DT, SIRADT As New DataTable
+        Dim SIRADT As DataTable
         Dim SIRA As Long
         Dim Miktar As Double = 0
         Dim MasaDurum As String = XL_MasaAdisyon
@@ -299,7 +298,7 @@ Module General
         Dim sq As String = ""
 
 
-        Dim dt2 As New DataTable
+        Dim dt2 As DataTable
 
         ' In demo mode, adding is refused once stkhmas holds more than 50 rows.
         If demo_mod = True Then

@@ -20,7 +20,7 @@ Partial Public Class Tahsilat
         KPUAN = 0
         HPUAN = 0
         KPUAN1 = 0
-        Dim TBL As New DataTable
+        Dim TBL As DataTable
         SRG = ""
         SRG = SRG & " SELECT SUM(a_kpuan) AS kpuan" 'KPUAN 
         SRG = SRG & " FROM " & KUL.tfrm & "puancari"
@@ -201,7 +201,7 @@ Partial Public Class Tahsilat
 
     Private Sub Tahsilat_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim SRG As String = ""
-        Dim S1 As New DataTable
+        Dim S1 As DataTable
         Label52.Tag = KUL.PERSONEL_ID
         Label52.Text = KUL.PERSONEL_ADI
 
