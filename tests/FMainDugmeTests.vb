@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' FMain: the bill's buttons and labels (issue 6): send, print, cancel, complimentary, portion, notes, bill list, merging, customer, keys.
+' FMain: the bill's buttons and labels: send, print, cancel, complimentary, portion, notes, bill list, merging, customer, keys.
 Public Class FMainDugmeTests
 
     ' Table 1 full with open bill 7.

@@ -1,4 +1,4 @@
-' FMain: the start, the venues, opening a bill and filling it (issue 4), and the rules they rest on.
+' FMain: the start, the venues, opening a bill and filling it, and the rules they rest on.
 Public Class FMainTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' Tahsilat: taking the payment and closing the bill (issue 5), and the rules of Hesapla and Onayla.
+' Tahsilat: taking the payment and closing the bill, and the rules of Hesapla and Onayla.
 Public Class TahsilatTests
 
     ' Bill 7 of customer Cari open on table 1: Çorba 60 and Kebap 250 (310), and the test's rows.

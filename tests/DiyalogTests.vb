@@ -1,5 +1,5 @@
-' FTerazi and Kartlar (issue 3): the rules inside the dialogs, worked through FMain as the program opens them.
-Public Class SinifTests
+' FTerazi and Kartlar: the rules inside the dialogs, worked through FMain as the program opens them.
+Public Class DiyalogTests
 
     ' Taps ButPan1's barcode button, which opens FTerazi.
     Private Sub Barkod(ByVal F As FMain)
