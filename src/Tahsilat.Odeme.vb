@@ -615,16 +615,19 @@ Partial Public Class Tahsilat
     Private Sub LblKK_Click(sender As Object, e As EventArgs) Handles lblKK1.Click, lblKK2.Click
         Dim Kart As eyaz.Tsayi = If(sender Is lblKK1, Tsayi4, Tsayi9)
         If Val(If(sender Is lblKK1, Label27, Label46).Tag) = 0 Then Exit Sub
+        Hesapla()
         Kart.TextBox1.Text = Kart.D_Deger + Kalan()
         Hesapla()
     End Sub
 
     Private Sub LblPuan_Click(sender As Object, e As EventArgs) Handles lblPuan.Click
+        Hesapla()
         Tsayi6.TextBox1.Text = Math.Min(Val(Label43.Text), Tsayi6.D_Deger + Kalan())
         Hesapla()
     End Sub
 
     Private Sub LblAcikHesap_Click(sender As Object, e As EventArgs) Handles lblAcikHesap.Click
+        Hesapla()
         Tsayi10.TextBox1.Text = Tsayi10.D_Deger + Kalan()
         Hesapla()
     End Sub

@@ -103,6 +103,21 @@ Public Class TahsilatTests
     End Sub
 
     <Fact>
+    Public Sub KrediKarti_YazilanTutarIkiKezSayilmaz()
+        Hazirla(1)
+        Dim Ekran As String = ""
+        Using F = Kapat(Sub(t)
+                            t.Tsayi4.TextBox1.Text = "100" ' typed, the box not left
+                            Tikla(t.lblKK1)
+                            Ekran = t.Tsayi4.TextBox1.Text & ":" & t.L_Kalan.Text
+                            Tikla(t.btnOnayla)
+                        End Sub)
+            Assert.Equal("310:.00", Ekran)
+            Assert.Equal("KREDI KARTI:0:1:310.0:1.0:310.0", Tahsilatlar())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AcikHesap_CariBakiyesiniArttirir()
         Hazirla(2)
         Using F = Kapat(Sub(t)
